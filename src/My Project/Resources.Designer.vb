@@ -1,0 +1,28 @@
+Namespace My.Resources
+
+    ''' <summary>
+    ''' Strongly typed access to the resources of My Project\Resources.resx.
+    ''' </summary>
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute()>
+    Friend Module Resources
+
+        Private resourceMan As Global.System.Resources.ResourceManager
+
+        Friend ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
+            Get
+                If resourceMan Is Nothing Then
+                    resourceMan = New Global.System.Resources.ResourceManager("VALSAVAN.Resources", GetType(Resources).Assembly)
+                End If
+                Return resourceMan
+            End Get
+        End Property
+
+        Friend ReadOnly Property WORLD1() As Global.System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("WORLD1"), Global.System.Drawing.Bitmap)
+            End Get
+        End Property
+
+    End Module
+
+End Namespace
