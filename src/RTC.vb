@@ -217,7 +217,7 @@ Public Class RTC
                     MessageBox.Show("「world1.bmp」画像ファイルが有りませんので変更できませんでした。")
                 Else
                     PictureBox1.Image = System.Drawing.Image.FromFile("world1.bmp")
-                    Settings.ComboPicture.Text = "world1.bmp"
+                    Settings.ComboPicture.Text = "WORLD1.bmp"
                 End If
             Case "WORLD2.bmp"
                 Ts = Dir("WORLD2.bmp", FileAttribute.Normal)
@@ -225,7 +225,7 @@ Public Class RTC
                     MessageBox.Show("「world2.bmp」画像ファイルが有りませんので変更できませんでした。")
                 Else
                     PictureBox1.Image = System.Drawing.Image.FromFile("world2.bmp")
-                    Settings.ComboPicture.Text = "world2.bmp"
+                    Settings.ComboPicture.Text = "WORLD2.bmp"
                 End If
             Case "WORLD3.bmp"
                 Ts = Dir("WORLD3.bmp", FileAttribute.Normal)
@@ -233,7 +233,7 @@ Public Class RTC
                     MessageBox.Show("「world3.bmp」画像ファイルが有りませんので変更できませんでした。")
                 Else
                     PictureBox1.Image = System.Drawing.Image.FromFile("world3.bmp")
-                    Settings.ComboPicture.Text = "world3.bmp"
+                    Settings.ComboPicture.Text = "WORLD3.bmp"
                 End If
             Case "WORLD4.bmp"
                 Ts = Dir("WORLD4.bmp", FileAttribute.Normal)
@@ -241,7 +241,7 @@ Public Class RTC
                     MessageBox.Show("「world4.bmp」画像ファイルが有りませんので変更できませんでした。")
                 Else
                     PictureBox1.Image = System.Drawing.Image.FromFile("world4.bmp")
-                    Settings.ComboPicture.Text = "world4.bmp"
+                    Settings.ComboPicture.Text = "WORLD4.bmp"
                 End If
             Case "WORLD5.bmp"
                 Ts = Dir("WORLD5.bmp", FileAttribute.Normal)
@@ -249,7 +249,7 @@ Public Class RTC
                     MessageBox.Show("「world5.bmp」画像ファイルが有りませんので変更できませんでした。")
                 Else
                     PictureBox1.Image = System.Drawing.Image.FromFile("world5.bmp")
-                    Settings.ComboPicture.Text = "world5.bmp"
+                    Settings.ComboPicture.Text = "WORLD5.bmp"
                 End If
             Case Else
                 PictureBox1.Image = System.Drawing.Image.FromFile("world1.bmp")
@@ -384,8 +384,9 @@ Public Class RTC
     End Sub
 
     ''' <summary>
-    ''' Raised on a serial-port worker thread, so label text and the picture refresh go to the UI
-    ''' thread through BeginInvoke. changeDT and Phenkan carry the values across.
+    ''' Raised on a serial-port worker thread, so label text, the picture refresh and the needles
+    ''' drawn after it go to the UI thread through BeginInvoke. changeDT and Phenkan carry the
+    ''' values across.
     ''' </summary>
     Private Sub SerialPort1_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles SerialPort1.DataReceived
         On Error Resume Next
@@ -425,7 +426,6 @@ Public Class RTC
                     ReadLine = Mid(ReadLine, 7)
                     Me.BeginInvoke(New MethodInvoker(AddressOf Lbl_ref))
                     Me.BeginInvoke(New MethodInvoker(AddressOf Gr_Refresh))
-                    Call AZ_Change(Phenkan)
                 Else
                     If (Len(ReadLine) > 5) Then
                         ReadLine = Mid(ReadLine, 2)
@@ -441,6 +441,7 @@ Public Class RTC
     Private Sub Gr_Refresh()
         On Error Resume Next
         PictureBox1.Refresh()
+        Call AZ_Change(Phenkan)
     End Sub
 
     Private Sub Lbl_ref()

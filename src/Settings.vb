@@ -14,12 +14,18 @@ Private Sub SettingsLoad(ByVal eventSender As System.Object, ByVal eventArgs As 
 
 End Sub
 
-Private Sub Settings_CLOSING(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.FormClosing
+Private Sub Settings_CLOSING(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
     On Error Resume Next
     ' PortNo must take the box value before Kankyou_Right runs, so the port number is included
     ' when the settings are written.
     PortNo = Text_Port.Text
     Call RTC.Kankyou_Right()
+    ' A user's close only hides the window: RTC reads the values through this default instance,
+    ' which a close would dispose.
+    If e.CloseReason = CloseReason.UserClosing Then
+        e.Cancel = True
+        Me.Hide()
+    End If
     Beep()
 End Sub
 
