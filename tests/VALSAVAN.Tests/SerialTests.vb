@@ -1,0 +1,58 @@
+Public Class SerialTests
+
+    <Fact>
+    Sub ButtonsSendLeftStopRight()
+        Run(Sub()
+                Start()
+                RTC().But_L.PerformClick()
+                RTC().But_STP.PerformClick()
+                RTC().But_R.PerformClick()
+                Assert.True(WaitUntil(Function() Sent() = "L" & vbCrLf & vbLf & "A" & vbCrLf & vbLf & "R" & vbCrLf & vbLf), Sent())
+            End Sub)
+    End Sub
+
+    <Fact>
+    Sub SettingsSendButtonSendsTheCommandText()
+        Run(Sub()
+                Start()
+                Settings().Show()
+                Settings().TextBox4.Text = "M123"
+                Settings().But_Send.PerformClick()
+                Assert.True(WaitUntil(Function() Sent() = "M123" & vbCrLf & vbLf), Sent())
+            End Sub)
+    End Sub
+
+    <Fact>
+    Sub ReplyAZSetsTheReadingAndOtherChunksAreSkipped()
+        Run(Sub()
+                Start()
+                Reply("AZ=12x" & vbCrLf)
+                Pump(400)
+                Reply("XZ=123" & vbCrLf)
+                Pump(400)
+                Assert.Equal("000", RTC().LabelRtc59.Text)
+                Reply("AZ=123" & vbCrLf)
+                Assert.True(WaitUntil(Function() RTC().LabelRtc59.Text = "123"))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Sub PortNoEditReopensThePortAndClosingSettingsTakesTheNewPort()
+        Run(Sub()
+                Start()
+                Settings().Show()
+                Pump(200)
+                Settings().Text_Port.Text = "05"
+                Assert.True(RTC().SerialPort1.IsOpen)
+                Assert.Equal("Port=05 True", RTC().Label_Port.Text)
+                OpenFarEnd("COM6")
+                Settings().Text_Port.Text = "6"
+                Settings().Close()
+                Assert.Equal("COM6", RTC().SerialPort1.PortName)
+                Assert.True(RTC().SerialPort1.IsOpen)
+                RTC().But_R.PerformClick()
+                Assert.True(WaitUntil(Function() Sent() = "R" & vbCrLf & vbLf), Sent())
+            End Sub)
+    End Sub
+
+End Class
