@@ -31,8 +31,19 @@ Public Class SerialTests
                 Reply("XZ=123" & vbCrLf)
                 Pump(400)
                 Assert.Equal("000", RTC().LabelRtc59.Text)
-                Reply("AZ=123" & vbCrLf)
-                Assert.True(WaitUntil(Function() RTC().LabelRtc59.Text = "123"))
+                Reply("AZ=045" & vbCrLf)
+                Assert.True(WaitUntil(Function() RTC().LabelRtc59.Text = "045"))
+                Reply("AZ=090" & vbCrLf)
+                Assert.True(WaitUntil(Function() RTC().LabelRtc59.Text = "090"))
+                Pump(300)
+                ' The blue needle points right from the centre of the map.
+                Dim map As PictureBox = RTC().PictureBox1
+                Using screen As New Bitmap(1, 1)
+                    Using g As Graphics = Graphics.FromImage(screen)
+                        g.CopyFromScreen(map.PointToScreen(New Point(map.Width \ 2 + map.Width \ 4, map.Height \ 2)), Point.Empty, New Size(1, 1))
+                    End Using
+                    Assert.Equal(Color.Blue.ToArgb(), screen.GetPixel(0, 0).ToArgb())
+                End Using
             End Sub)
     End Sub
 
