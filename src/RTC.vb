@@ -345,8 +345,8 @@ Public Class RTC
             PathY = (pRectangle.Bottom - pRectangle.Top) / 2
             MouseX = Val(Mid(aaa, InStr(aaa, " ", Microsoft.VisualBasic.CompareMethod.Binary) + 1))
             MouseY = Val(Mid(aaa, 1, InStr(aaa, " ", Microsoft.VisualBasic.CompareMethod.Binary) - 1))
-            SHOUT = PathX - MouseX
-            SHIN = PathY - MouseY
+            SHOUT = PathY - MouseX
+            SHIN = PathX - MouseY
             RRR = Atn2(SHIN, SHOUT) * 360 / 6.28 - 90
             Dim ANGLE As Short
             ' Label5 holds the bearing with the offset already added. MAP3 subtracts it again to
@@ -557,8 +557,8 @@ Public Class RTC
             PathY = (pRectangle.Bottom - pRectangle.Top) / 2
             MouseX = Val(Mid(aaa, InStr(aaa, " ", Microsoft.VisualBasic.CompareMethod.Binary) + 1))
             MouseY = Val(Mid(aaa, 1, InStr(aaa, " ", Microsoft.VisualBasic.CompareMethod.Binary) - 1))
-            SHOUT = PathX - MouseX
-            SHIN = PathY - MouseY
+            SHOUT = PathY - MouseX
+            SHIN = PathX - MouseY
             RRR = Atn2(SHIN, SHOUT) * 360 / 6.28 - 90
             Dim ANGLE As Short
             ANGLE = CShort(RRR) + Val(Settings.Text_Offset.Text)

@@ -2,10 +2,10 @@ Imports System.Reflection
 
 Public Class ClickTests
 
-    ''' <summary>Moves the pointer to a point of the map and clicks it; returns Label5.</summary>
-    Private Function ClickMap(ByVal x As Double, ByVal y As Double) As Integer
+    ''' <summary>Moves the pointer right and down of the map's centre, clicks it and returns Label5.</summary>
+    Private Function ClickMap(ByVal right As Integer, ByVal down As Integer) As Integer
         Dim map As PictureBox = RTC().PictureBox1
-        Cursor.Position = map.PointToScreen(New Point(CInt(map.Width * x), CInt(map.Height * y)))
+        Cursor.Position = map.PointToScreen(New Point(map.Width \ 2 + right, map.Height \ 2 + down))
         Pump(100)
         GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(map, {EventArgs.Empty})
         Pump(100)
@@ -15,12 +15,14 @@ Public Class ClickTests
     <Fact>
     Sub ClickSendsTheBearingFromTheCentre()
         Run(Sub()
-                Start()
-                Assert.InRange(ClickMap(0.5, 0.1), 0, 1)
-                Assert.InRange(ClickMap(0.9, 0.5), 89, 91)
-                Assert.InRange(ClickMap(0.5, 0.9), 179, 181)
-                Assert.InRange(ClickMap(0.1, 0.5), 269, 271)
-                Assert.InRange(ClickMap(0.9, 0.1), 44, 46)
+                ' A map taller than wide, so that its two halves can't stand in for each other.
+                Start("<SetDispH> 384" & vbCrLf & "<SetDispW> 264" & vbCrLf & "<Port> 5" & vbCrLf & "<Speed> 9600,N,8,1" & vbCrLf)
+                Assert.True(RTC().PictureBox1.Height - RTC().PictureBox1.Width > 50)
+                Assert.InRange(ClickMap(0, -100), 0, 1)
+                Assert.InRange(ClickMap(100, 0), 89, 91)
+                Assert.InRange(ClickMap(0, 100), 179, 181)
+                Assert.InRange(ClickMap(-100, 0), 269, 271)
+                Assert.InRange(ClickMap(80, -80), 44, 46)
                 Assert.True(WaitUntil(Function() Sent().Split({vbCrLf & vbLf}, StringSplitOptions.RemoveEmptyEntries).Length = 10), Sent())
                 Dim commands As String() = Sent().Split({vbCrLf & vbLf}, StringSplitOptions.RemoveEmptyEntries)
                 Assert.Matches("^M00[01]$", commands(0))
@@ -34,9 +36,9 @@ Public Class ClickTests
         Run(Sub()
                 Start()
                 Settings().Text_Offset.Text = "20"
-                Assert.InRange(ClickMap(0.9, 0.5), 109, 111)
+                Assert.InRange(ClickMap(100, 0), 109, 111)
                 Settings().Text_Offset.Text = "-30"
-                Assert.InRange(ClickMap(0.5, 0.1), 330, 331)
+                Assert.InRange(ClickMap(0, -100), 330, 331)
             End Sub)
     End Sub
 
