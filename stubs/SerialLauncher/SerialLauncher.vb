@@ -14,11 +14,7 @@ Public Module SerialLauncher
     Sub Main(ByVal args As String())
         Dim entry As MethodInfo = Assembly.LoadFrom(args(0)).EntryPoint
         StartDataReceivedPump()
-        If entry.GetParameters().Length = 0 Then
-            entry.Invoke(Nothing, Nothing)
-        Else
-            entry.Invoke(Nothing, New Object() {args.Skip(1).ToArray()})
-        End If
+        entry.Invoke(Nothing, New Object() {args.Skip(1).ToArray()})
     End Sub
 
     Public Sub StartDataReceivedPump()

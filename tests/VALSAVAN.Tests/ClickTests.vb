@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 Public Class ClickTests
 
     ''' <summary>Moves the pointer right and down of the map's centre, clicks it and returns Label5.</summary>
@@ -7,7 +5,7 @@ Public Class ClickTests
         Dim map As PictureBox = RTC().PictureBox1
         Cursor.Position = map.PointToScreen(New Point(map.Width \ 2 + right, map.Height \ 2 + down))
         Pump(100)
-        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(map, {EventArgs.Empty})
+        RaiseClick(map)
         Pump(100)
         Return CInt(RTC().Label5.Text)
     End Function

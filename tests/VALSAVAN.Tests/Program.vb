@@ -71,7 +71,8 @@ Friend Module Program
 
     ''' <summary>Closes the main window, as a user does, and drops the forms.</summary>
     Sub Quit()
-        If Global.VALSAVAN.My.MyProject.Forms.m_RTC IsNot Nothing Then RTC().Close()
+        Dim main As Global.VALSAVAN.RTC = Global.VALSAVAN.My.MyProject.Forms.m_RTC
+        If main IsNot Nothing AndAlso Not main.IsDisposed Then main.Close()
         Global.VALSAVAN.My.MyProject.Forms.Settings = Nothing
         Global.VALSAVAN.My.MyProject.Forms.RTC = Nothing
         If FarEnd IsNot Nothing AndAlso Not FarEnd.HasExited Then FarEnd.Kill()
@@ -112,6 +113,11 @@ Friend Module Program
     Sub Reply(ByVal text As String)
         FarEnd.StandardInput.Write(text)
         FarEnd.StandardInput.Flush()
+    End Sub
+
+    ''' <summary>Raises a control's Click, as a user's click does.</summary>
+    Sub RaiseClick(ByVal control As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(control, {EventArgs.Empty})
     End Sub
 
     Function ConfigLines() As String()

@@ -25,7 +25,7 @@ Public Class SettingsTests
                 Start()
                 Settings().Show()
                 Dim check As ComboBox = Settings().Combo_PortCheck
-                GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(check, {EventArgs.Empty})
+                RaiseClick(check)
                 Assert.Equal(Global.VALSAVAN.My.MyProject.Computer.Ports.SerialPortNames, check.Items.Cast(Of String)())
                 check.SelectedIndex = check.Items.Add("COM3")
                 Assert.Equal("3", Settings().Text_Port.Text)
@@ -81,8 +81,7 @@ Public Class SettingsTests
                 RTC().Close()
                 Assert.Contains("<Offset> 20", ConfigLines())
                 Assert.Contains("<Picture> WORLD3.bmp", ConfigLines())
-                Global.VALSAVAN.My.MyProject.Forms.Settings = Nothing
-                Global.VALSAVAN.My.MyProject.Forms.RTC = Nothing
+                Quit()
                 Dim saved As String = File.ReadAllText(ConfigFile)
                 Start(saved)
                 Assert.Equal("20", Settings().Text_Offset.Text)
