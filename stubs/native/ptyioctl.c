@@ -1,6 +1,6 @@
 /* Stand-in for a serial line's modem-control lines on a pty, preloaded into Mono (LD_PRELOAD).
- * Mono's SerialPort sets DTR and RTS with TIOCMGET, TIOCMBIS and TIOCMBIC; a Linux pty refuses
- * them with ENOTTY. Those requests succeed here on a pty (reading back no lines set); every other
+ * Mono's SerialPort sets DTR and RTS with TIOCMGET and TIOCMSET; a Linux pty refuses them with
+ * ENOTTY. Those requests succeed here on a pty (reading back no lines set); every other
  * call goes to the real ioctl unchanged. */
 #define _GNU_SOURCE
 #include <dlfcn.h>
@@ -22,7 +22,7 @@ int ioctl(int fd, unsigned long request, ...)
         real_ioctl = (int (*)(int, unsigned long, void *))dlsym(RTLD_NEXT, "ioctl");
     rc = real_ioctl(fd, request, arg);
     if (rc == -1 && errno == ENOTTY &&
-        (request == TIOCMGET || request == TIOCMBIS || request == TIOCMBIC || request == TIOCMSET)) {
+        (request == TIOCMGET || request == TIOCMSET)) {
         if (request == TIOCMGET && arg)
             *(int *)arg = 0;
         return 0;
