@@ -76,6 +76,7 @@ Private Sub Text_Port_TextChanged(sender As Object, e As EventArgs) Handles Text
     If RTC.SerialPort1.IsOpen Then
         RTC.SerialPort1.Close()
     End If
+    RTC.SerialPort1.PortName = ("COM" & Text_Port.Text)
     RTC.SerialPort1.Open()
     RTC.Label_Port.Text = "Port=" & (Text_Port.Text) & " " & RTC.SerialPort1.IsOpen
 End Sub

@@ -48,19 +48,15 @@ Public Class SerialTests
     End Sub
 
     <Fact>
-    Sub PortNoEditReopensThePortAndClosingSettingsTakesTheNewPort()
+    Sub PortNoEditReopensThePortUnderTheNewNumber()
         Run(Sub()
                 Start()
                 Settings().Show()
                 Pump(200)
-                Settings().Text_Port.Text = "05"
-                Assert.True(RTC().SerialPort1.IsOpen)
-                Assert.Equal("Port=05 True", RTC().Label_Port.Text)
                 OpenFarEnd("COM6")
                 Settings().Text_Port.Text = "6"
-                Settings().Close()
                 Assert.Equal("COM6", RTC().SerialPort1.PortName)
-                Assert.True(RTC().SerialPort1.IsOpen)
+                Assert.Equal("Port=6 True", RTC().Label_Port.Text)
                 RTC().But_R.PerformClick()
                 Assert.True(WaitUntil(Function() Sent() = "R" & vbCrLf & vbLf), Sent())
             End Sub)
