@@ -28,18 +28,21 @@ Public Class RTC
     Friend Sp_Voice As New Speech.Synthesis.SpeechSynthesizer
     ''' <summary>
     ''' Speak blocks until the phrase ends, so it runs on a new thread to keep the form responsive.
-    ''' The text passes through VoiceText.
+    ''' The text passes through VoiceText and is handed to the thread as it is at the call; the
+    ''' threads speak one phrase at a time.
     ''' </summary>
     Friend Sub Voice(ByVal Vo As String)
         On Error Resume Next
         VoiceText = Vo
         Dim thread As New Thread(AddressOf ThreadMethod)
-        thread.Start()
+        thread.Start(VoiceText)
     End Sub
 
-    Friend Sub ThreadMethod()
+    Friend Sub ThreadMethod(ByVal Text As Object)
         On Error Resume Next
-        Sp_Voice.Speak(VoiceText)
+        SyncLock Sp_Voice
+            Sp_Voice.Speak(Text)
+        End SyncLock
     End Sub
 
     Private Sub RTCLoad(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
@@ -66,8 +69,8 @@ Public Class RTC
             End If
             SerialPort1.PortName = ("COM" & Settings.Text_Port.Text)
             ' Only the number before the first comma of Speed is used, so "9600,N,8,1" sets 9600
-            ' baud; parity, data and stop bits are not applied. Speed must contain a comma.
-            SerialPort1.BaudRate = CInt(Mid(Settings.Text_Speed.Text, 1, InStr(Settings.Text_Speed.Text, ",", CompareMethod.Binary) - 1))
+            ' baud; parity, data and stop bits are not applied. A plain "4800" sets 4800.
+            SerialPort1.BaudRate = CInt(Split(Settings.Text_Speed.Text, ",")(0))
             SerialPort1.Open()
             ' DTR is raised after Open and lowered again on closing.
             SerialPort1.DtrEnable = True
@@ -208,6 +211,8 @@ Public Class RTC
     Friend Sub BMP_Select()
         On Error Resume Next
         Dim Ts As String = ""
+        ' The map shown before is released once another has taken its place.
+        Dim OldImage As Image = PictureBox1.Image
         Select Case Settings.ComboPicture.Text
             Case "WORLD1.bmp"
                 ' Dir and FromFile resolve the bare name against the current directory, not
@@ -254,6 +259,9 @@ Public Class RTC
             Case Else
                 PictureBox1.Image = System.Drawing.Image.FromFile("world1.bmp")
         End Select
+        If OldImage IsNot Nothing AndAlso OldImage IsNot PictureBox1.Image Then
+            OldImage.Dispose()
+        End If
     End Sub
 
     ''' <summary>
@@ -274,7 +282,7 @@ Public Class RTC
         If SerialPort1.IsOpen = True And PrgStart < "5" Then
             SerialPort1.Close()
             SerialPort1.PortName = ("COM" & Settings.Text_Port.Text)
-            SerialPort1.BaudRate = CInt(Mid(Settings.Text_Speed.Text, 1, InStr(Settings.Text_Speed.Text, ",", CompareMethod.Binary) - 1))
+            SerialPort1.BaudRate = CInt(Split(Settings.Text_Speed.Text, ",")(0))
             SerialPort1.Open()
             SerialPort1.DtrEnable = True
         End If
@@ -476,13 +484,15 @@ Public Class RTC
         R2 = (CX * 0.75)
         ' 90 - A makes bearing 0 point up and larger bearings turn clockwise. y is negated because
         ' screen y grows downward.
-        X2 = CSng(R2 * Math.Cos((0.017477222222222224 * (90 - AA2))) + CX)
-        Y2 = CSng(-1 * R2 * Math.Sin((0.017477222222222224 * (90 - AA2))) + CY)
+        X2 = CSng(R2 * Math.Cos((PI() / 180 * (90 - AA2))) + CX)
+        Y2 = CSng(-1 * R2 * Math.Sin((PI() / 180 * (90 - AA2))) + CY)
         If AA2 > 90 Then
-            X2 = CSng(R2 * Math.Cos((0.017477222222222224 * (450 - AA2))) + CX)
-            Y2 = CSng(-1 * R2 * Math.Sin((0.017477222222222224 * (450 - AA2))) + CY)
+            X2 = CSng(R2 * Math.Cos((PI() / 180 * (450 - AA2))) + CX)
+            Y2 = CSng(-1 * R2 * Math.Sin((PI() / 180 * (450 - AA2))) + CY)
         End If
         Gra.DrawLine(Pen1, CX, CY, X2, Y2)
+        Pen1.Dispose()
+        Gra.Dispose()
     End Sub
 
     Private Sub MAP2()
@@ -503,14 +513,16 @@ Public Class RTC
         CY = CSng(PictureBox1.ClientRectangle.Height / 2)
         AA2 = CSng(Label5.Text)
         R2 = CSng(CX * 0.85)
-        X2 = CSng(R2 * Math.Cos(0.017477222222222224 * (90 - AA2)) + CX)
-        Y2 = CSng(-1 * R2 * Math.Sin(0.017477222222222224 * (90 - AA2)) + CY)
+        X2 = CSng(R2 * Math.Cos(PI() / 180 * (90 - AA2)) + CX)
+        Y2 = CSng(-1 * R2 * Math.Sin(PI() / 180 * (90 - AA2)) + CY)
         If AA2 > 90 Then
-            X2 = CSng(R2 * Math.Cos((0.017477222222222224 * (450 - AA2))) + CX)
-            Y2 = CSng(-1 * R2 * Math.Sin((0.017477222222222224 * (450 - AA2))) + CY)
+            X2 = CSng(R2 * Math.Cos((PI() / 180 * (450 - AA2))) + CX)
+            Y2 = CSng(-1 * R2 * Math.Sin((PI() / 180 * (450 - AA2))) + CY)
         End If
 
         Gra.DrawLine(Pen1, CX, CY, X2, Y2)
+        Pen1.Dispose()
+        Gra.Dispose()
     End Sub
 
     Private Sub MAP3()
@@ -530,17 +542,19 @@ Public Class RTC
         CX = CSng(PictureBox1.ClientRectangle.Width / 2)
         CY = CSng(PictureBox1.ClientRectangle.Height / 2)
         R2 = CSng(CX * 0.85)
-        X2 = CSng(R2 * Math.Cos(0.017477222222222224 * (90 - AA2)) + CX)
-        Y2 = CSng(-1 * R2 * Math.Sin(0.017477222222222224 * (90 - AA2)) + CY)
+        X2 = CSng(R2 * Math.Cos(PI() / 180 * (90 - AA2)) + CX)
+        Y2 = CSng(-1 * R2 * Math.Sin(PI() / 180 * (90 - AA2)) + CY)
         If AA2 > 90 Then
-            X2 = CSng(R2 * Math.Cos((0.017477222222222224 * (450 - AA2))) + CX)
-            Y2 = CSng(-1 * R2 * Math.Sin((0.017477222222222224 * (450 - AA2))) + CY)
+            X2 = CSng(R2 * Math.Cos((PI() / 180 * (450 - AA2))) + CX)
+            Y2 = CSng(-1 * R2 * Math.Sin((PI() / 180 * (450 - AA2))) + CY)
         End If
 
         Gra.DrawLine(Pen1, CX, CY, X2, Y2)
+        Pen1.Dispose()
+        Gra.Dispose()
     End Sub
 
-    Private Sub PictureBox1_Click() Handles PictureBox1.Click
+    Private Sub PictureBox1_Click()
         On Error Resume Next
         Dim pHwnd As Integer = PictureBox1.Handle.ToInt32()
         Dim pRectangle As RECT

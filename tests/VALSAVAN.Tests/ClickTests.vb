@@ -21,10 +21,10 @@ Public Class ClickTests
                 Assert.InRange(ClickMap(0, 100), 179, 181)
                 Assert.InRange(ClickMap(-100, 0), 269, 271)
                 Assert.InRange(ClickMap(80, -80), 44, 46)
-                Assert.True(WaitUntil(Function() Sent().Split({vbCrLf & vbLf}, StringSplitOptions.RemoveEmptyEntries).Length = 10), Sent())
+                Assert.True(WaitUntil(Function() Sent().Split({vbCrLf & vbLf}, StringSplitOptions.RemoveEmptyEntries).Length = 5), Sent())
                 Dim commands As String() = Sent().Split({vbCrLf & vbLf}, StringSplitOptions.RemoveEmptyEntries)
                 Assert.Matches("^M00[01]$", commands(0))
-                Assert.Equal("M" & RTC().Label5.Text.PadLeft(3, "0"c), commands(9))
+                Assert.Equal("M" & RTC().Label5.Text.PadLeft(3, "0"c), commands(4))
                 Assert.All(commands, Sub(c) Assert.Matches("^M[0-9]{3}$", c))
             End Sub)
     End Sub
