@@ -7,17 +7,17 @@ Module Module1
     Public Declare Function GetCursorPos Lib "user32" (ByRef lpPoint As POINTAPI) As Integer
 
     Public Structure POINTAPI
-        Dim Dx As Integer
-        Dim Dy As Integer
+        Dim X As Integer
+        Dim Y As Integer
     End Structure
 
     ''' <summary>
     ''' Field order must match the Win32 RECT layout.
     ''' </summary>
     Public Structure RECT
-        Dim Left_Renamed As Integer
+        Dim Left As Integer
         Dim Top As Integer
-        Dim Right_Renamed As Integer
+        Dim Right As Integer
         Dim Bottom As Integer
     End Structure
 

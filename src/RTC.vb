@@ -340,26 +340,26 @@ Public Class RTC
         Dim pPosition As POINTAPI
 
         Call GetCursorPos(pPosition)
-        Dim aaa As String
+        Dim CursorOffset As String
         Dim PathX, PathY As Short
         Dim MouseX, MouseY As Short
-        Dim RRR, SHOUT, SHIN As Double
+        Dim Bearing, SHOUT, SHIN As Double
         If GetWindowRect(pHwnd, pRectangle) Then
             ' Cursor screen position minus the box's screen corner, written as "dx  dy" with two
-            ' spaces. The text after the first space (dy) becomes MouseX and the text before it
-            ' (dx) becomes MouseY, so "310  120" gives MouseX 120 and MouseY 310.
-            aaa = pPosition.Dx - pRectangle.Left_Renamed & "  " & pPosition.Dy - pRectangle.Top
-            PathX = (pRectangle.Right_Renamed - pRectangle.Left_Renamed) / 2
+            ' spaces. The text before the first space (dx) becomes MouseX and the text after it
+            ' (dy) becomes MouseY, so "310  120" gives MouseX 310 and MouseY 120.
+            CursorOffset = pPosition.X - pRectangle.Left & "  " & pPosition.Y - pRectangle.Top
+            PathX = (pRectangle.Right - pRectangle.Left) / 2
             PathY = (pRectangle.Bottom - pRectangle.Top) / 2
-            MouseX = Val(Mid(aaa, InStr(aaa, " ", Microsoft.VisualBasic.CompareMethod.Binary) + 1))
-            MouseY = Val(Mid(aaa, 1, InStr(aaa, " ", Microsoft.VisualBasic.CompareMethod.Binary) - 1))
-            SHOUT = PathY - MouseX
-            SHIN = PathX - MouseY
-            RRR = Atn2(SHIN, SHOUT) * 360 / 6.28 - 90
+            MouseY = Val(Mid(CursorOffset, InStr(CursorOffset, " ", Microsoft.VisualBasic.CompareMethod.Binary) + 1))
+            MouseX = Val(Mid(CursorOffset, 1, InStr(CursorOffset, " ", Microsoft.VisualBasic.CompareMethod.Binary) - 1))
+            SHOUT = PathY - MouseY
+            SHIN = PathX - MouseX
+            Bearing = Atn2(SHIN, SHOUT) * 360 / 6.28 - 90
             Dim ANGLE As Short
             ' Label5 holds the bearing with the offset already added. MAP3 subtracts it again to
             ' draw the bearing without it.
-            ANGLE = CShort(RRR) + Val(Settings.Text_Offset.Text)
+            ANGLE = CShort(Bearing) + Val(Settings.Text_Offset.Text)
             ' Only negative results are wrapped, and by one turn only. An offset of 20 on a
             ' bearing of -70 gives -50, stored as 310.
             If ANGLE < 0 Then
@@ -561,21 +561,21 @@ Public Class RTC
         Dim pPosition As POINTAPI
 
         Call GetCursorPos(pPosition)
-        Dim aaa As String
+        Dim CursorOffset As String
         Dim PathX, PathY As Short
         Dim MouseX, MouseY As Short
-        Dim RRR, SHOUT, SHIN As Double
+        Dim Bearing, SHOUT, SHIN As Double
         If GetWindowRect(pHwnd, pRectangle) Then
-            aaa = pPosition.Dx - pRectangle.Left_Renamed & "  " & pPosition.Dy - pRectangle.Top
-            PathX = (pRectangle.Right_Renamed - pRectangle.Left_Renamed) / 2
+            CursorOffset = pPosition.X - pRectangle.Left & "  " & pPosition.Y - pRectangle.Top
+            PathX = (pRectangle.Right - pRectangle.Left) / 2
             PathY = (pRectangle.Bottom - pRectangle.Top) / 2
-            MouseX = Val(Mid(aaa, InStr(aaa, " ", Microsoft.VisualBasic.CompareMethod.Binary) + 1))
-            MouseY = Val(Mid(aaa, 1, InStr(aaa, " ", Microsoft.VisualBasic.CompareMethod.Binary) - 1))
-            SHOUT = PathY - MouseX
-            SHIN = PathX - MouseY
-            RRR = Atn2(SHIN, SHOUT) * 360 / 6.28 - 90
+            MouseY = Val(Mid(CursorOffset, InStr(CursorOffset, " ", Microsoft.VisualBasic.CompareMethod.Binary) + 1))
+            MouseX = Val(Mid(CursorOffset, 1, InStr(CursorOffset, " ", Microsoft.VisualBasic.CompareMethod.Binary) - 1))
+            SHOUT = PathY - MouseY
+            SHIN = PathX - MouseX
+            Bearing = Atn2(SHIN, SHOUT) * 360 / 6.28 - 90
             Dim ANGLE As Short
-            ANGLE = CShort(RRR) + Val(Settings.Text_Offset.Text)
+            ANGLE = CShort(Bearing) + Val(Settings.Text_Offset.Text)
             If ANGLE < 0 Then
                 ANGLE = ANGLE + 360
             End If
