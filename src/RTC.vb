@@ -81,8 +81,7 @@ Public Class RTC
 
         ' Starts the external program named in Settings only when the switch option is checked.
         If Settings.Check_Switch.Checked = True Then
-            Dim sub1 As System.Diagnostics.Process
-            sub1 = System.Diagnostics.Process.Start(Settings.Text_SwAddress.Text)
+            System.Diagnostics.Process.Start(Settings.Text_SwAddress.Text)
         End If
         PrgStart = "1"
 
@@ -398,7 +397,6 @@ Public Class RTC
     ''' </summary>
     Private Sub SerialPort1_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles SerialPort1.DataReceived
         On Error Resume Next
-        Dim Ts(0 To 0) As Object
         Dim ReadLine As String
         Dim rc As Double = 0.0
         If SerialPort1.IsOpen = False Then
@@ -480,15 +478,15 @@ Public Class RTC
         ' Pink dot at the centre, then the blue needle for the bearing the controller reports. It
         ' is drawn shorter (0.75 of CX) than the target needles (0.85) so both stay visible.
         Gra.FillEllipse(Brushes.Pink, CX - 7, CY - 7, 14, 14)
-        AA2 = CSng(PHenkanValue)
+        AA2 = PHenkanValue
         R2 = (CX * 0.75)
         ' 90 - A makes bearing 0 point up and larger bearings turn clockwise. y is negated because
         ' screen y grows downward.
-        X2 = CSng(R2 * Math.Cos((PI() / 180 * (90 - AA2))) + CX)
-        Y2 = CSng(-1 * R2 * Math.Sin((PI() / 180 * (90 - AA2))) + CY)
+        X2 = R2 * Math.Cos((PI() / 180 * (90 - AA2))) + CX
+        Y2 = -1 * R2 * Math.Sin((PI() / 180 * (90 - AA2))) + CY
         If AA2 > 90 Then
-            X2 = CSng(R2 * Math.Cos((PI() / 180 * (450 - AA2))) + CX)
-            Y2 = CSng(-1 * R2 * Math.Sin((PI() / 180 * (450 - AA2))) + CY)
+            X2 = R2 * Math.Cos((PI() / 180 * (450 - AA2))) + CX
+            Y2 = -1 * R2 * Math.Sin((PI() / 180 * (450 - AA2))) + CY
         End If
         Gra.DrawLine(Pen1, CX, CY, X2, Y2)
         Pen1.Dispose()
@@ -509,15 +507,15 @@ Public Class RTC
         Dim X2, Y2 As Single
         Dim AA2 As Single
         Dim R2 As Single
-        CX = CSng(PictureBox1.ClientRectangle.Width / 2)
-        CY = CSng(PictureBox1.ClientRectangle.Height / 2)
-        AA2 = CSng(Label5.Text)
-        R2 = CSng(CX * 0.85)
-        X2 = CSng(R2 * Math.Cos(PI() / 180 * (90 - AA2)) + CX)
-        Y2 = CSng(-1 * R2 * Math.Sin(PI() / 180 * (90 - AA2)) + CY)
+        CX = PictureBox1.ClientRectangle.Width / 2
+        CY = PictureBox1.ClientRectangle.Height / 2
+        AA2 = Label5.Text
+        R2 = CX * 0.85
+        X2 = R2 * Math.Cos(PI() / 180 * (90 - AA2)) + CX
+        Y2 = -1 * R2 * Math.Sin(PI() / 180 * (90 - AA2)) + CY
         If AA2 > 90 Then
-            X2 = CSng(R2 * Math.Cos((PI() / 180 * (450 - AA2))) + CX)
-            Y2 = CSng(-1 * R2 * Math.Sin((PI() / 180 * (450 - AA2))) + CY)
+            X2 = R2 * Math.Cos((PI() / 180 * (450 - AA2))) + CX
+            Y2 = -1 * R2 * Math.Sin((PI() / 180 * (450 - AA2))) + CY
         End If
 
         Gra.DrawLine(Pen1, CX, CY, X2, Y2)
@@ -538,15 +536,15 @@ Public Class RTC
         Dim AA2 As Single
         Dim R2 As Single
         ' With Offset 20 and Label5 at 120, this needle points to 100.
-        AA2 = CSng(Val(Label5.Text) - Val(Settings.Text_Offset.Text))
-        CX = CSng(PictureBox1.ClientRectangle.Width / 2)
-        CY = CSng(PictureBox1.ClientRectangle.Height / 2)
-        R2 = CSng(CX * 0.85)
-        X2 = CSng(R2 * Math.Cos(PI() / 180 * (90 - AA2)) + CX)
-        Y2 = CSng(-1 * R2 * Math.Sin(PI() / 180 * (90 - AA2)) + CY)
+        AA2 = Val(Label5.Text) - Val(Settings.Text_Offset.Text)
+        CX = PictureBox1.ClientRectangle.Width / 2
+        CY = PictureBox1.ClientRectangle.Height / 2
+        R2 = CX * 0.85
+        X2 = R2 * Math.Cos(PI() / 180 * (90 - AA2)) + CX
+        Y2 = -1 * R2 * Math.Sin(PI() / 180 * (90 - AA2)) + CY
         If AA2 > 90 Then
-            X2 = CSng(R2 * Math.Cos((PI() / 180 * (450 - AA2))) + CX)
-            Y2 = CSng(-1 * R2 * Math.Sin((PI() / 180 * (450 - AA2))) + CY)
+            X2 = R2 * Math.Cos((PI() / 180 * (450 - AA2))) + CX
+            Y2 = -1 * R2 * Math.Sin((PI() / 180 * (450 - AA2))) + CY
         End If
 
         Gra.DrawLine(Pen1, CX, CY, X2, Y2)
@@ -581,7 +579,7 @@ Public Class RTC
             End If
             Label5.Text = ANGLE
             Call MAP2()
-            If CDbl(Settings.Text_Offset.Text) > 0 Then
+            If Settings.Text_Offset.Text > 0 Then
                 Call MAP3()
             End If
             If SerialPort1.IsOpen Then
