@@ -44,7 +44,7 @@ Partial Class Settings
         Me.Group_Options = New System.Windows.Forms.GroupBox()
         Me.Label5 = New System.Windows.Forms.Label()
         Me.Label4 = New System.Windows.Forms.Label()
-        Me.But_hOMEpAGE = New System.Windows.Forms.Button()
+        Me.But_HomePage = New System.Windows.Forms.Button()
         Me.GroupPort.SuspendLayout()
         Me.Group_Command.SuspendLayout()
         Me.Group_Options.SuspendLayout()
@@ -262,16 +262,16 @@ Partial Class Settings
         Me.Label4.TabIndex = 21
         Me.Label4.Text = "Address"
         '
-        'But_hOMEpAGE
+        'But_HomePage
         '
-        Me.But_hOMEpAGE.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
-        Me.But_hOMEpAGE.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.But_hOMEpAGE.Location = New System.Drawing.Point(348, 9)
-        Me.But_hOMEpAGE.Name = "But_hOMEpAGE"
-        Me.But_hOMEpAGE.Size = New System.Drawing.Size(140, 114)
-        Me.But_hOMEpAGE.TabIndex = 25
-        Me.But_hOMEpAGE.Text = "バージョンアップ" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "チェック"
-        Me.But_hOMEpAGE.UseVisualStyleBackColor = False
+        Me.But_HomePage.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.But_HomePage.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.But_HomePage.Location = New System.Drawing.Point(348, 9)
+        Me.But_HomePage.Name = "But_HomePage"
+        Me.But_HomePage.Size = New System.Drawing.Size(140, 114)
+        Me.But_HomePage.TabIndex = 25
+        Me.But_HomePage.Text = "バージョンアップ" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "チェック"
+        Me.But_HomePage.UseVisualStyleBackColor = False
         '
         'Settings
         '
@@ -279,7 +279,7 @@ Partial Class Settings
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.ClientSize = New System.Drawing.Size(500, 366)
-        Me.Controls.Add(Me.But_hOMEpAGE)
+        Me.Controls.Add(Me.But_HomePage)
         Me.Controls.Add(Me.Label6)
         Me.Controls.Add(Me.Group_Options)
         Me.Controls.Add(Me.Group_Command)
@@ -320,5 +320,5 @@ Partial Class Settings
     Friend WithEvents ComboPicture As ComboBox
     Friend WithEvents Label3 As Label
     Friend WithEvents Label6 As Label
-    Friend WithEvents But_hOMEpAGE As Button
+    Friend WithEvents But_HomePage As Button
 End Class

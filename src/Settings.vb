@@ -57,7 +57,7 @@ Friend Sub Check_Switch_CheckedChanged(ByVal sender As Object, ByVal e As System
     Beep()
 End Sub
 
-Private Sub But_Send_Click_1(sender As Object, e As EventArgs) Handles But_Send.Click
+Private Sub But_Send_Click(sender As Object, e As EventArgs) Handles But_Send.Click
     On Error Resume Next
     If RTC.SerialPort1.IsOpen = True Then
         Call RTC.SerialPort1.WriteLine(TextBox4.Text & vbCrLf)
@@ -88,7 +88,7 @@ Private Sub Text_Offset_TextChanged(sender As Object, e As EventArgs) Handles Te
 
 End Sub
 
-Private Sub But_hOMEpAGE_Click(sender As Object, e As EventArgs) Handles But_hOMEpAGE.Click
+Private Sub But_HomePage_Click(sender As Object, e As EventArgs) Handles But_HomePage.Click
     Dim p As New System.Diagnostics.Process()
     p.StartInfo.FileName = "https://homepage.example/"
     p.Start()
